@@ -121,7 +121,6 @@ Partial Class Form_Config
         Me.txt_auto.Name = "txt_auto"
         Me.txt_auto.Size = New System.Drawing.Size(67, 20)
         Me.txt_auto.TabIndex = 9
-        Me.txt_auto.Text = "10"
         Me.txt_auto.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label4

@@ -25,11 +25,10 @@ Public Class Form_Config
             chk_auto.Checked = .b_chk_auto
             chk_Info.Checked = .b_chk_info
             Form_Notify.Timer_FileChange.Enabled = .b_chk_auto
-            ' Assigning the stored value raises TextChanged when it differs from the designer
-            ' default "10", which saves it again.
+            ' Assigning the stored value raises TextChanged, which saves it again.
             txt_auto.Text = .Scan_Time
             If .b_chk_auto Then
-                TSSL_info.Text = lang(5) & .Scan_Time & lang(6)
+                TSSL_info.Text = lang(5) & " " & .Scan_Time & " " & lang(6)
             Else
                 TSSL_info.Text = lang(11)
             End If
