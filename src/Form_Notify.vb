@@ -65,8 +65,8 @@ Public Class Form_Notify
 
     Private Sub Timer_FileChange_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_FileChange.Tick
         ' With a 1000 ms interval each tick is one second. For Scan_Time = 10 the text counts 10
-        ' down to 1, and the check runs on the tenth tick. The counter and the check run whether
-        ' or not b_chk_auto is set.
+        ' down to 1, and the check runs on the tenth tick. The counter runs whether or not
+        ' b_chk_auto is set; the check runs only when it is set.
         Static i As Integer = 0
 
         If My.Settings.b_chk_auto Then
@@ -80,7 +80,7 @@ Public Class Form_Notify
         i += 1
         If i >= My.Settings.Scan_Time Then
             i = 0
-            Sauvegarde_NewFich()
+            If My.Settings.b_chk_auto Then Sauvegarde_NewFich()
         End If
 
     End Sub

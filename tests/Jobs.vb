@@ -114,7 +114,12 @@ Public Class Automatic_checking
     <Fact>
     Public Sub Check_box_and_interval_drive_the_timer()
         Jobs.Run(Sub()
+                     ' At start the timer ticks with checking off, and makes no backup.
+                     Program.Settings.Scan_Time = 1
                      Program.Forms.Form_Notify.Show()
+                     Pump(Function() Program.Forms.Form_Notify.ntInc.Text.EndsWith(" - Stop"))
+                     Assert.EndsWith(" - Stop", Program.Forms.Form_Notify.ntInc.Text)
+                     Assert.Empty(Directory.GetFiles(Backups))
                      Program.Forms.Form_Config.Show()
                      With Program.Forms.Form_Config
                          .chk_auto.Checked = True
