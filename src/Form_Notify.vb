@@ -5,7 +5,7 @@ Public Class Form_Notify
         GetOSLanguage = System.Globalization.CultureInfo.InstalledUICulture.IetfLanguageTag
     End Function
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Notify_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'vérifie l'existence du repertoire de backup écrit dans la configuration
         'vérifie l'existence du fichier à surveiller écrit dans la configuration
         '     sinon, affiche le form de configuration

@@ -14,7 +14,7 @@ Module Mod_Main
 
     ''' <summary>
     ''' Any value other than "fr" gives English. This must run before the timer reads lang(5),
-    ''' lang(6) and lang(11). Form_Load calls it first, on the same thread.
+    ''' lang(6) and lang(11). Form_Notify_Load calls it first, on the same thread.
     ''' </summary>
     Public Sub Change_lang()
         Select Case My.Settings.Choix_Lang
